@@ -58,23 +58,25 @@ Public Class frmMain
         'move splitter bar in property grid so property field is visible upon program load
         'Get the type of the property grid
         Dim pgvType As Type = prpgBlastParameters.GetType()
-        ' Reaches the non-public gridView field and MoveSplitterTo method by name. If either name
-        ' does not exist, fi or met is Nothing and the next call throws.
+        ' Reaches the non-public gridView field and MoveSplitterTo method by name. Where either is
+        ' missing (Mono's PropertyGrid has neither), the splitter is left where it is.
         Dim fi As FieldInfo = pgvType.GetField("gridView", BindingFlags.NonPublic Or BindingFlags.Instance)
 
-        'Get the current value of the gridView varialbe in the PropertyGrid instance
-        Dim pgv As Object = fi.GetValue(Me.prpgBlastParameters)
-        Dim t As Type = pgv.GetType()
+        If fi IsNot Nothing Then
+            'Get the current value of the gridView varialbe in the PropertyGrid instance
+            Dim pgv As Object = fi.GetValue(Me.prpgBlastParameters)
+            Dim t As Type = pgv.GetType()
 
-        'Define the MoveSplitterTo method
-        Dim met As MethodInfo = t.GetMethod( _
-                "MoveSplitterTo", _
-                BindingFlags.NonPublic Or BindingFlags.Instance)
+            'Define the MoveSplitterTo method
+            Dim met As MethodInfo = t.GetMethod( _
+                    "MoveSplitterTo", _
+                    BindingFlags.NonPublic Or BindingFlags.Instance)
 
-        'Invoke the specific pgv and post the parameter in
-        Dim pos As Integer = 220
-        ' Moves the splitter to 220 pixels so the value column is visible on start-up.
-        met.Invoke(pgv, New Object() {pos})
+            'Invoke the specific pgv and post the parameter in
+            Dim pos As Integer = 220
+            ' Moves the splitter to 220 pixels so the value column is visible on start-up.
+            If met IsNot Nothing Then met.Invoke(pgv, New Object() {pos})
+        End If
 
         'initialize graphs
         initializeGraph(Me.gphPreviewData, "X", "Y", "Review UFC Input Data")
