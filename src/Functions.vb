@@ -16,8 +16,8 @@ Module Functions
 
 #Region "From VBABlastPressures.BAS"
 
-    Private Declare Function XBalloonMsgShow Lib "\XBalloonMsgDll.dll" (ByRef lpszTitle As String, _
-    ByRef lpszMsg As String, ByVal hCtrl As Integer, _
+    Private Declare Function XBalloonMsgShow Lib "\XBalloonMsgDll.dll" (ByVal lpszTitle As String, _
+    ByVal lpszMsg As String, ByVal hCtrl As Integer, _
     ByVal hParent As Integer, ByVal hInstance As Integer, _
     ByVal hIcon As Integer, ByVal bUseBalloonTips As Integer, _
     ByVal nTimeOutSeconds As Integer, ByVal pRect As Integer, _

@@ -1197,7 +1197,7 @@ Public Class frmMain
         End If
 
         'modify "Copy" text
-        menuStrip.Items("Copy").Text = "Copy image"
+        menuStrip.Items("copy").Text = "Copy image"
     End Sub
 
     'copy data from the pressure time-history graph
