@@ -183,4 +183,16 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Sub AboutBoxShowsVersion()
+        Using form = OpenForm()
+            form.AboutBPCToolStripMenuItem.PerformClick()
+            Dim about = Application.OpenForms.OfType(Of frmAbout).Single()
+            Assert.True(about.Visible)
+            Assert.Equal("Version 1.0.0", about.lblVersion.Text)
+            about.btnOK.PerformClick()
+            Assert.Empty(Application.OpenForms.OfType(Of frmAbout))
+        End Using
+    End Sub
+
 End Class
