@@ -195,4 +195,37 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Sub CheckForUpdatesComparesTheServedVersion()
+        ' the update server's stand-in, in a folder of its own with the version file it serves
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UpdateServer.exe"), IO.Path.Combine(folder, "UpdateServer.exe"))
+        Dim versionFile = IO.Path.Combine(folder, "BPCversion.txt")
+        IO.File.WriteAllText(versionFile, "1.0.0")
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        Dim server = Process.Start(New ProcessStartInfo("mono", IO.Path.Combine(folder, "UpdateServer.exe") & " " & port) With {
+                                   .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            server.StandardOutput.ReadLine()
+            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
+            Using form = OpenForm()
+                Assert.StartsWith("Your version of Blast Pressure Calculator (v1.0.0) is up to date.",
+                                  MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
+                IO.File.WriteAllText(versionFile, "1.0.1")
+                Assert.StartsWith("A newer version of Blast Pressure Calculator  is available.",
+                                  MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
+                server.Kill()
+                server.WaitForExit()
+                Assert.StartsWith("Cannot check for the latest version of Blast Pressure Calculator.",
+                                  MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
+            End Using
+        Finally
+            If Not server.HasExited Then server.Kill()
+        End Try
+    End Sub
+
 End Class
