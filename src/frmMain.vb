@@ -106,7 +106,7 @@ Public Class frmMain
         Me.BlastProperties.Add(Me.LoadData("ScaledtoNeg", "Scaled Negative Phase Duration", "Scaled Negative Phase Duration"))
         Me.BlastProperties.Add(Me.LoadData("PrNeg", "Negative Reflected Pressure", "Negative Reflected Pressure"))
         Me.BlastProperties.Add(Me.LoadData("PsNeg", "Negative Incident Pressure", "Negative Incident Pressure"))
-        Me.BlastProperties.Add(Me.LoadData("IrNeg", "Scaled Negative Reflected Impulse", "Scaled Negative Reflected Pressure"))
+        Me.BlastProperties.Add(Me.LoadData("IrNeg", "Scaled Negative Reflected Impulse", "Scaled Negative Reflected Impulse"))
         Me.BlastProperties.Add(Me.LoadData("IsNeg", "Scaled Negative Incident Impulse", "Scaled Negative Incident Impulse"))
 
         'Pr vs AOI (i.e the Cr_Alpha vs. Theta Curves)
@@ -142,7 +142,7 @@ Public Class frmMain
         Me.PrVsAOI.Last.Value = 200
         Me.PrVsAOI.Add(Me.LoadData("PrVsAOI_300", "PrVsAOI-300", "Pso= 300 psi"))
         Me.PrVsAOI.Last.Value = 300
-        Me.PrVsAOI.Add(Me.LoadData("PrVsAOI_400", "PrVsAOI-400", "Pso= 400 si"))
+        Me.PrVsAOI.Add(Me.LoadData("PrVsAOI_400", "PrVsAOI-400", "Pso= 400 psi"))
         Me.PrVsAOI.Last.Value = 400
         Me.PrVsAOI.Add(Me.LoadData("PrVsAOI_500", "PrVsAOI-500", "Pso= 500 psi"))
         Me.PrVsAOI.Last.Value = 500

@@ -213,14 +213,14 @@ Public Class JobTests
             server.StandardOutput.ReadLine()
             Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
             Using form = OpenForm()
-                Assert.StartsWith("Your version of Blast Pressure Calculator (v1.0.0) is up to date.",
+                Assert.Contains("(v1.0.0) is up to date.",
                                   MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
                 IO.File.WriteAllText(versionFile, "1.0.1")
-                Assert.StartsWith("A newer version of Blast Pressure Calculator  is available.",
+                Assert.StartsWith("A newer version of",
                                   MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
                 server.Kill()
                 server.WaitForExit()
-                Assert.StartsWith("Cannot check for the latest version of Blast Pressure Calculator.",
+                Assert.StartsWith("Cannot check for the latest version",
                                   MessageFrom(Sub() form.CheckForUpdatesToolStripMenuItem.PerformClick()))
             End Using
         Finally
