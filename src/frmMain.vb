@@ -1387,7 +1387,7 @@ Public Class frmMain
         Try
             ' The relative path is resolved against the current working directory. Any failure to
             ' open lands in the message below.
-            System.Diagnostics.Process.Start("OverPressure Help File.pdf")
+            OpenWithDesktop("OverPressure Help File.pdf")
         Catch ex As Exception
             MsgBox("Cannot open file ""OverPressure Help File.pdf"" in the root install directory. Please trying reinstalling the program and try again.", MsgBoxStyle.OkOnly, "Error opening help file!")
         End Try
@@ -1397,22 +1397,30 @@ Public Class frmMain
 
 #Region "DISPLAY OTHER WEBSIES AND CONTACT ME ROUTINES - DIRECT USER TO WEBSITES"
 
+    'hand a file or address to the desktop's opener (xdg-open where the platform is Unix)
+    Private Sub OpenWithDesktop(target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            If Not target.Contains(":") AndAlso Not IO.File.Exists(target) Then Throw New IO.FileNotFoundException("File not found", target)
+            System.Diagnostics.Process.Start("xdg-open", """" & target & """")
+        Else
+            System.Diagnostics.Process.Start(target)
+        End If
+    End Sub
+
     Private Sub HttpwwwgarsaviocaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HttpwwwgarsaviocaToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.blast-research.example/")
+        OpenWithDesktop("http://www.blast-research.example/")
     End Sub
 
     Private Sub HttpwwwericwellerexcomToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HttpwwwericwellerexcomToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.author-site.example/")
+        OpenWithDesktop("http://www.author-site.example/")
     End Sub
 
     Private Sub ContactMeToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ContactMeToolStripMenuItem.Click
-        Dim proc As New Process
-        proc.StartInfo.FileName = "mailto:contact@author-site.example?subject=BPC Software Contact Email&body=I have a question or compliment!"
-        proc.Start()
+        OpenWithDesktop("mailto:contact@author-site.example?subject=BPC Software Contact Email&body=I have a question or compliment!")
     End Sub
 
     Private Sub GetUFC0334002ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles GetUFC0334002ToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.wbdg.org/ccb/DOD/UFC/ufc_3_340_02.pdf")
+        OpenWithDesktop("http://www.wbdg.org/ccb/DOD/UFC/ufc_3_340_02.pdf")
     End Sub
 
 #End Region

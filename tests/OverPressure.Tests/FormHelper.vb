@@ -44,6 +44,29 @@ Module FormHelper
         Return text
     End Function
 
+    'runs an action with a recording xdg-open first on PATH, and gives back what it was handed
+    Function HandedToOpener(action As Action, expected As Integer) As String()
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Dim log = IO.Path.Combine(folder, "opened.txt")
+        Dim script = IO.Path.Combine(folder, "xdg-open")
+        IO.File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$1"" >> """ & log & """" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+        Dim handed = New String() {}
+        Dim deadline = Date.Now.AddSeconds(10)
+        Do While handed.Length < expected AndAlso Date.Now < deadline
+            Threading.Thread.Sleep(100)
+            If IO.File.Exists(log) Then handed = IO.File.ReadAllLines(log)
+        Loop
+        Return handed
+    End Function
+
     'reads a field or calls a method that the form keeps to itself
     Function Hidden(target As Object, name As String, ParamArray args() As Object) As Object
         Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance

@@ -196,6 +196,44 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub ViewHelpHandsThePdfToTheDesktopOrSaysItIsMissing()
+        Dim workingFolder = Environment.CurrentDirectory
+        Using form = OpenForm()
+            Try
+                Dim message As String = "none"
+                Dim viewHelp = Sub() message = MessageFrom(Sub() form.ViewHelpToolStripMenuItem.PerformClick())
+                Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+                Assert.Equal({"OverPressure Help File.pdf"}, HandedToOpener(viewHelp, 1))
+                Assert.Null(message)
+
+                Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+                Assert.Empty(HandedToOpener(viewHelp, 0))
+                Assert.StartsWith("Cannot open file ""OverPressure Help File.pdf""", message)
+            Finally
+                Environment.CurrentDirectory = workingFolder
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Sub LinksHandTheirAddressesToTheDesktop()
+        Using form = OpenForm()
+            Dim handed = HandedToOpener(Sub()
+                                            form.HttpwwwgarsaviocaToolStripMenuItem.PerformClick()
+                                            form.HttpwwwericwellerexcomToolStripMenuItem.PerformClick()
+                                            form.GetUFC0334002ToolStripMenuItem.PerformClick()
+                                            form.ContactMeToolStripMenuItem.PerformClick()
+                                        End Sub, 4)
+            ' each opener runs on its own, so they may finish in any order
+            Dim addresses = {"http://www.blast-research.example/", "http://www.author-site.example/",
+                             "http://www.wbdg.org/ccb/DOD/UFC/ufc_3_340_02.pdf",
+                             "mailto:contact@author-site.example?subject=BPC Software Contact Email&body=I have a question or compliment!"}
+            Assert.Equal(addresses.OrderBy(Function(a) a), handed.OrderBy(Function(a) a))
+            Assert.True(form.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Sub CheckForUpdatesComparesTheServedVersion()
         ' the update server's stand-in, in a folder of its own with the version file it serves
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
