@@ -211,8 +211,8 @@ Public Class frmMain
 
     ''' <summary>
     ''' Parses a text resource as CSV. The first non-blank line gives the X and Y axis titles, and
-    ''' every later non-blank line gives one "x,y" pair, read with CDbl in the current culture.
-    ''' Points keep file order.
+    ''' every later non-blank line gives one "x,y" pair, read with a "." decimal point in any
+    ''' culture. Points keep file order.
     ''' </summary>
     Private Function LoadData(ByRef myResource As String, ByRef myName As String, ByRef myDisplayName As String) As BlastProperties
 
@@ -243,8 +243,8 @@ Public Class frmMain
                 iCount += 1
             Else
                 Dim xyTemp As New BlastProperties.XY
-                xyTemp.X = CDbl(values(0))
-                xyTemp.Y = CDbl(values(1))
+                xyTemp.X = Double.Parse(values(0), Globalization.CultureInfo.InvariantCulture)
+                xyTemp.Y = Double.Parse(values(1), Globalization.CultureInfo.InvariantCulture)
                 BP.Points.Add(xyTemp)
             End If
         End While
@@ -986,13 +986,13 @@ Public Class frmMain
 
     'change unit labels
     Private Sub ChangeLabelUnits()
-        ' Converts whatever is in the inputs and rounds to one decimal, so repeated switching
-        ' drifts: 10 ft becomes 3.0 m and then 9.8 ft.
+        ' Converts the inputs that hold a number (others stay as typed) and rounds to one decimal,
+        ' so repeated switching drifts: 10 ft becomes 3.0 m and then 9.8 ft.
         If SoftwareUnits = Units.Metric Then
             'change lables
             Me.lblStandoffUnit.Text = "m"
             'convert input values
-            If Not Me.txtStandoff.Text = "" Then
+            If IsNumeric(Me.txtStandoff.Text) Then
                 Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) / 3.28084).ToString("N1")
                 ' Updating the tracking string stops a later Leave event from treating the
                 ' conversion as a user edit and clearing the results.
@@ -1002,7 +1002,7 @@ Public Class frmMain
             'change labels
             Me.lblTNTMassUnit.Text = "kg"
             'convert input values
-            If Not Me.txtTNTMass.Text = "" Then
+            If IsNumeric(Me.txtTNTMass.Text) Then
                 Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) / 2.20462).ToString("N1")
                 Me.myTNTMass = Me.txtTNTMass.Text
             End If
@@ -1010,7 +1010,7 @@ Public Class frmMain
             'change labels
             Me.lblPressureUnit.Text = "kPa"
             'convert input values
-            If Not Me.txtPressure.Text = "" Then
+            If IsNumeric(Me.txtPressure.Text) Then
                 ' 0.14503773773020923 is psi per kPa, so dividing psi by it gives kPa: 10 psi
                 ' becomes 68.9 kPa. Pressure and impulse have no tracking string, so edits to them
                 ' never clear results.
@@ -1020,7 +1020,7 @@ Public Class frmMain
             'change labels
             Me.lblImpulseUnit.Text = "kPa-ms"
             'convert input values
-            If Not Me.txtImpulse.Text = "" Then
+            If IsNumeric(Me.txtImpulse.Text) Then
                 ' Impulse uses the same factor, psi-ms to kPa-ms; time stays in ms.
                 Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) / 0.14503773773020923).ToString("N1")
             End If
@@ -1062,7 +1062,7 @@ Public Class frmMain
             'change lables
             Me.lblStandoffUnit.Text = "ft"
             'convert input values
-            If Not Me.txtStandoff.Text = "" Then
+            If IsNumeric(Me.txtStandoff.Text) Then
                 Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) * 3.28084).ToString("N1")
                 Me.myStandOff = Me.txtStandoff.Text
             End If
@@ -1070,7 +1070,7 @@ Public Class frmMain
             'change labels
             Me.lblTNTMassUnit.Text = "lbs"
             'convert input values
-            If Not Me.txtTNTMass.Text = "" Then
+            If IsNumeric(Me.txtTNTMass.Text) Then
                 Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) * 2.20462).ToString("N1")
                 Me.myTNTMass = Me.txtTNTMass.Text
             End If
@@ -1078,14 +1078,14 @@ Public Class frmMain
             'change labels
             Me.lblPressureUnit.Text = "psi"
             'convert input values
-            If Not Me.txtPressure.Text = "" Then
+            If IsNumeric(Me.txtPressure.Text) Then
                 Me.txtPressure.Text = (Double.Parse(Me.txtPressure.Text) * 0.14503773773020923).ToString("N1")
             End If
 
             'change labels
             Me.lblImpulseUnit.Text = "psi-ms"
             'convert input values
-            If Not Me.txtImpulse.Text = "" Then
+            If IsNumeric(Me.txtImpulse.Text) Then
                 Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) * 0.14503773773020923).ToString("N1")
             End If
 
@@ -1441,10 +1441,9 @@ Public Class frmMain
             Dim localVersion As String = My.Settings.Version
 
             'convert version numbers as string to values
-            Dim LocalVersionValue As Double = Val(localVersion.Replace(".", ""))
-            ' Versions are compared as numbers after removing the dots, so "1.2.3" becomes 123.
-            ' Val reads the leading digits and ignores what follows.
-            Dim ServerVersionValue As Double = Val(temp.Replace(".", ""))
+            Dim LocalVersionValue As Version = New Version(localVersion)
+            ' Versions are compared part by part, so "1.1" is newer than "1.0.0".
+            Dim ServerVersionValue As Version = New Version(temp.Trim())
 
             'Compare version numbers
             If LocalVersionValue >= ServerVersionValue Then
@@ -1598,10 +1597,8 @@ Public Class frmMain
                 End If
 
                 ' CalculateBlastParameters clears the analysis and validates again, working from
-                ' the text boxes just written.
+                ' the text boxes just written, and sets the status for that run.
                 Call CalculateBlastParameters()
-                Me.tssStatus.Text = "Analysis OK"
-                Me.tssStatus.Image = Me.imgMain.Images(3)
             End If
 
 
@@ -1675,8 +1672,6 @@ Public Class frmMain
                 End If
 
                 Call CalculateBlastParameters()
-                Me.tssStatus.Text = "Analysis OK"
-                Me.tssStatus.Image = Me.imgMain.Images(3)
             End If
 
 

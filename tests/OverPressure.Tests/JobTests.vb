@@ -96,6 +96,12 @@ Public Class JobTests
             Assert.InRange(CDbl(form.txtStandoff.Text), 49.8, 50.2)
             Assert.Equal(CDbl(theta), CDbl(form.txtTheta.Text))
             Assert.NotNull(form.prpgBlastParameters.SelectedObject)
+
+            ' Z = 20 lies past the negative incident bound: the forward run's status stands
+            Compute(form, "1", "20", theta)
+            bp = CType(form.prpgBlastParameters.SelectedObject, clsBlastParameters)
+            BackCalculate(form, If(theta = "90", bp.Pso, bp.Pr).ToString("R"), If(theta = "90", bp.Iso, bp.Ir).ToString("R"), theta)
+            Assert.Equal("Analysis complete with errors.", form.tssStatus.Text)
         End Using
     End Sub
 
@@ -117,6 +123,12 @@ Public Class JobTests
             form.USCustomaryToolStripMenuItem.PerformClick()
             Assert.Equal("49.9", form.txtStandoff.Text)
             Assert.Equal("psi", form.lblPressureUnit.Text)
+
+            ' text that is not a number stays as typed
+            form.txtTNTMass.Text = "abc"
+            form.MetricToolStripMenuItem.PerformClick()
+            Assert.Equal("abc", form.txtTNTMass.Text)
+            Assert.Equal("kg", form.lblTNTMassUnit.Text)
         End Using
     End Sub
 

@@ -43,15 +43,22 @@ Public Class RuleTests
 
     <Fact>
     Sub LoadDataReadsTitlesThenPoints()
-        Using form = OpenForm()
-            Dim bp = CType(Hidden(form, "LoadData", "Pso", "Incident Pressure", "Incident"), BlastProperties)
-            Assert.Equal("Scaled Distance Z (ft/lb⅓)", bp.XTitle)
-            Assert.Equal("Incident Pressure Pso (psi)", bp.YTitle)
-            Assert.Equal("Incident", bp.DisplayName)
-            Assert.Equal(48, bp.Points.Count)
-            Assert.Equal(0.45, bp.Points(0).X)
-            Assert.Equal(100.0, bp.Points.Last.X)
-        End Using
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        ' in a culture whose decimal separator is a comma too
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using form = OpenForm()
+                Dim bp = CType(Hidden(form, "LoadData", "Pso", "Incident Pressure", "Incident"), BlastProperties)
+                Assert.Equal("Scaled Distance Z (ft/lb⅓)", bp.XTitle)
+                Assert.Equal("Incident Pressure Pso (psi)", bp.YTitle)
+                Assert.Equal("Incident", bp.DisplayName)
+                Assert.Equal(48, bp.Points.Count)
+                Assert.Equal(0.45, bp.Points(0).X)
+                Assert.Equal(100.0, bp.Points.Last.X)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
