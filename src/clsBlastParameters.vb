@@ -59,7 +59,7 @@ Public Class clsBlastParameters
         Get
             ' 2.20462 lb per kg, so 100 lb shows as "45.4".
             If Units = frmMain.Units.Metric Then
-                Return (W / 2.20462).ToString("n1")
+                Return (W / KGtoLBS).ToString("n1")
             Else
                 Return W.ToString("n1")
             End If
@@ -92,7 +92,7 @@ Public Class clsBlastParameters
         Get
             ' 3.28084 ft per m, so 50 ft shows as "15.2".
             If Units = frmMain.Units.Metric Then
-                Return (R / 3.28084).ToString("n1")
+                Return (R / METERStoFT).ToString("n1")
             Else
                 Return R.ToString("n1")
             End If
@@ -126,7 +126,7 @@ Public Class clsBlastParameters
             ' Feet become metres (÷ 3.28084), and per lb⅓ becomes per kg⅓ (× 2.20462^(1/3) ≈
             ' 1.3015). For example, Z = 10 gives 10 / 3.28084 × 1.3015 ≈ 3.97, shown as "4.0".
             If Units = frmMain.Units.Metric Then
-                Return (Z / 3.28084 * 1.3015012243168393).ToString("n1")
+                Return (Z / METERStoFT * 1.3015012243168393).ToString("n1")
             Else
                 Return Z.ToString("n1")
             End If
@@ -194,7 +194,7 @@ Public Class clsBlastParameters
             End If
             If Units = frmMain.Units.Metric Then
                 ' 0.14503773773020923 psi per kPa, so 14.5 psi shows as about "99.97".
-                Return (Pso / 0.14503773773020923).ToString("n2")
+                Return (Pso / KPAtoPSI).ToString("n2")
             Else
                 Return Pso.ToString("n2")
             End If
@@ -228,7 +228,7 @@ Public Class clsBlastParameters
             If Units = frmMain.Units.Metric Then
                 ' The same psi-to-kPa factor applies to impulse because the millisecond part is
                 ' unchanged.
-                Return (Iso / 0.14503773773020923).ToString("n2")
+                Return (Iso / KPAtoPSI).ToString("n2")
             Else
                 Return Iso.ToString("n2")
             End If
@@ -353,7 +353,7 @@ Public Class clsBlastParameters
                     temp(0) = PsoT(i)(0)
                     ' Only the pressure is converted; the time value passes through as ms.
                     If Units = frmMain.Units.Metric Then
-                        temp(1) = PsoT(i)(1) / 0.14503773773020923
+                        temp(1) = PsoT(i)(1) / KPAtoPSI
                     Else
                         temp(1) = PsoT(i)(1)
                     End If
@@ -397,7 +397,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (Pr / 0.14503773773020923).ToString("n2")
+                Return (Pr / KPAtoPSI).ToString("n2")
             Else
                 Return Pr.ToString("n2")
             End If
@@ -429,7 +429,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (Ir / 0.14503773773020923).ToString("n2")
+                Return (Ir / KPAtoPSI).ToString("n2")
             Else
                 Return Ir.ToString("n2")
             End If
@@ -521,7 +521,7 @@ Public Class clsBlastParameters
                     temp = New Double(1) {}
                     temp(0) = PrT(i)(0)
                     If Units = frmMain.Units.Metric Then
-                        temp(1) = PrT(i)(1) / 0.14503773773020923
+                        temp(1) = PrT(i)(1) / KPAtoPSI
                     Else
                         temp(1) = PrT(i)(1)
                     End If
@@ -598,7 +598,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (PsNeg / 0.14503773773020923).ToString("n2")
+                Return (PsNeg / KPAtoPSI).ToString("n2")
             Else
                 Return PsNeg.ToString("n2")
             End If
@@ -633,7 +633,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (PrNeg / 0.14503773773020923).ToString("n2")
+                Return (PrNeg / KPAtoPSI).ToString("n2")
             Else
                 Return PrNeg.ToString("n2")
             End If
@@ -669,7 +669,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (IsNeg / 0.14503773773020923).ToString("n2")
+                Return (IsNeg / KPAtoPSI).ToString("n2")
             Else
                 Return IsNeg.ToString("n2")
             End If
@@ -701,7 +701,7 @@ Public Class clsBlastParameters
                 Return "N/A"
             End If
             If Units = frmMain.Units.Metric Then
-                Return (IrNeg / 0.14503773773020923).ToString("n2")
+                Return (IrNeg / KPAtoPSI).ToString("n2")
             Else
                 Return IrNeg.ToString("n2")
             End If

@@ -598,8 +598,8 @@ Public Class frmMain
         ' All tables work in ft, lb, psi and ms, so metric input is converted here before any
         ' lookup: 3.28084 ft per m and 2.20462 lb per kg.
         If SoftwareUnits = Units.Metric Then
-            R = Double.Parse(Me.txtStandoff.Text) * 3.28084 'convert meters to feet
-            W = Double.Parse(txtTNTMass.Text) * 2.20462 'convert kg to lbs
+            R = Double.Parse(Me.txtStandoff.Text) * METERStoFT 'convert meters to feet
+            W = Double.Parse(txtTNTMass.Text) * KGtoLBS 'convert kg to lbs
         Else
             R = Double.Parse(Me.txtStandoff.Text)
             W = Double.Parse(txtTNTMass.Text)
@@ -679,7 +679,7 @@ Public Class frmMain
                 'compute new value
                 fracTempX = Me.BlastParameters.Pso * Me.BlastParameters.t_o * Math.Exp(-fracTempX_old) * (fracTempX_old * Math.Exp(fracTempX_old) - Math.Exp(fracTempX_old) + 1) / Me.BlastParameters.Iso / fracTempX_old
                 fracTempY += 1
-            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < 0.001 Or fracTempY > 50
+            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < EPSILON Or fracTempY > 50
 
             'store Beta_so as global variable
             Me.BlastParameters.beta_so = fracTempX
@@ -713,7 +713,7 @@ Public Class frmMain
                 'compute new value
                 fracTempX = Me.BlastParameters.Pr * Me.BlastParameters.t_o * Math.Exp(-fracTempX_old) * (fracTempX_old * Math.Exp(fracTempX_old) - Math.Exp(fracTempX_old) + 1) / Me.BlastParameters.Ir / fracTempX_old
                 fracTempY += 1
-            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < 0.001 Or fracTempY > 50
+            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < EPSILON Or fracTempY > 50
 
             'store Beta_r as global variable
             Me.BlastParameters.beta_r = fracTempX
@@ -832,7 +832,7 @@ Public Class frmMain
                     y_new2 = tmp
                     counter = counter + 1
 
-                Loop Until Math.Abs(tmp) < 0.001 Or counter > 50
+                Loop Until Math.Abs(tmp) < EPSILON Or counter > 50
 
                 'generate points for negative incident pressure plot
 
@@ -889,7 +889,7 @@ Public Class frmMain
                     y_new2 = tmp
                     counter = counter + 1
 
-                Loop Until Math.Abs(tmp) < 0.001 Or counter > 50
+                Loop Until Math.Abs(tmp) < EPSILON Or counter > 50
 
                 'generate points for negative reflected pressure plot
                 With Me.BlastParameters
@@ -993,7 +993,7 @@ Public Class frmMain
             Me.lblStandoffUnit.Text = "m"
             'convert input values
             If IsNumeric(Me.txtStandoff.Text) Then
-                Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) / 3.28084).ToString("N1")
+                Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) / METERStoFT).ToString("N1")
                 ' Updating the tracking string stops a later Leave event from treating the
                 ' conversion as a user edit and clearing the results.
                 Me.myStandOff = Me.txtStandoff.Text
@@ -1003,7 +1003,7 @@ Public Class frmMain
             Me.lblTNTMassUnit.Text = "kg"
             'convert input values
             If IsNumeric(Me.txtTNTMass.Text) Then
-                Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) / 2.20462).ToString("N1")
+                Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) / KGtoLBS).ToString("N1")
                 Me.myTNTMass = Me.txtTNTMass.Text
             End If
 
@@ -1011,10 +1011,10 @@ Public Class frmMain
             Me.lblPressureUnit.Text = "kPa"
             'convert input values
             If IsNumeric(Me.txtPressure.Text) Then
-                ' 0.14503773773020923 is psi per kPa, so dividing psi by it gives kPa: 10 psi
+                ' KPAtoPSI is psi per kPa, so dividing psi by it gives kPa: 10 psi
                 ' becomes 68.9 kPa. Pressure and impulse have no tracking string, so edits to them
                 ' never clear results.
-                Me.txtPressure.Text = (Double.Parse(Me.txtPressure.Text) / 0.14503773773020923).ToString("N1")
+                Me.txtPressure.Text = (Double.Parse(Me.txtPressure.Text) / KPAtoPSI).ToString("N1")
             End If
 
             'change labels
@@ -1022,7 +1022,7 @@ Public Class frmMain
             'convert input values
             If IsNumeric(Me.txtImpulse.Text) Then
                 ' Impulse uses the same factor, psi-ms to kPa-ms; time stays in ms.
-                Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) / 0.14503773773020923).ToString("N1")
+                Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) / KPAtoPSI).ToString("N1")
             End If
 
             'adjust graph unit labels and data
@@ -1063,7 +1063,7 @@ Public Class frmMain
             Me.lblStandoffUnit.Text = "ft"
             'convert input values
             If IsNumeric(Me.txtStandoff.Text) Then
-                Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) * 3.28084).ToString("N1")
+                Me.txtStandoff.Text = (Double.Parse(Me.txtStandoff.Text) * METERStoFT).ToString("N1")
                 Me.myStandOff = Me.txtStandoff.Text
             End If
 
@@ -1071,7 +1071,7 @@ Public Class frmMain
             Me.lblTNTMassUnit.Text = "lbs"
             'convert input values
             If IsNumeric(Me.txtTNTMass.Text) Then
-                Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) * 2.20462).ToString("N1")
+                Me.txtTNTMass.Text = (Double.Parse(Me.txtTNTMass.Text) * KGtoLBS).ToString("N1")
                 Me.myTNTMass = Me.txtTNTMass.Text
             End If
 
@@ -1079,14 +1079,14 @@ Public Class frmMain
             Me.lblPressureUnit.Text = "psi"
             'convert input values
             If IsNumeric(Me.txtPressure.Text) Then
-                Me.txtPressure.Text = (Double.Parse(Me.txtPressure.Text) * 0.14503773773020923).ToString("N1")
+                Me.txtPressure.Text = (Double.Parse(Me.txtPressure.Text) * KPAtoPSI).ToString("N1")
             End If
 
             'change labels
             Me.lblImpulseUnit.Text = "psi-ms"
             'convert input values
             If IsNumeric(Me.txtImpulse.Text) Then
-                Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) * 0.14503773773020923).ToString("N1")
+                Me.txtImpulse.Text = (Double.Parse(Me.txtImpulse.Text) * KPAtoPSI).ToString("N1")
             End If
 
 
@@ -1513,8 +1513,8 @@ Public Class frmMain
 
         ' The angle needs no conversion. Pressure and impulse go to psi and psi-ms for the tables.
         If SoftwareUnits = Units.Metric Then
-            p0 = Double.Parse(Me.txtPressure.Text) * 0.14503773773020923  'convert from kPa to psi
-            i0 = Double.Parse(Me.txtImpulse.Text) * 0.14503773773020923 'convert kPa-ms to psi-ms
+            p0 = Double.Parse(Me.txtPressure.Text) * KPAtoPSI  'convert from kPa to psi
+            i0 = Double.Parse(Me.txtImpulse.Text) * KPAtoPSI 'convert kPa-ms to psi-ms
             r = Double.Parse(Me.txtAOI2.Text)
 
         Else
@@ -1550,7 +1550,7 @@ Public Class frmMain
                 PG = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
 
                 ' p0 is above zero after validation, so the relative error is defined.
-                If Math.Abs((PG - p0) / p0) <= 0.001 Then
+                If Math.Abs((PG - p0) / p0) <= EPSILON Then
                     PVAL = ZVal
                     Exit Do
                 End If
@@ -1587,8 +1587,8 @@ Public Class frmMain
                     ' The US result is rounded to one decimal before conversion to metric. The
                     ' forward run below uses these rounded inputs, so its pressure can differ
                     ' slightly from the target.
-                    Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / 3.28084) 'convert from feet to meters
-                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / 2.20462) 'convert from lbs to kg
+                    Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / METERStoFT) 'convert from feet to meters
+                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
                     Me.txtTheta.Text = r.ToString("N1")
                 ElseIf SoftwareUnits = Units.USCustomary Then
                     Me.txtStandoff.Text = standoff.ToString("N1")
@@ -1629,7 +1629,7 @@ Public Class frmMain
                 Dim PRVAL As Double = CrALPHA * cr
                 Dim cr2 As Double = LinearInterpolator2D(PrVsAOI, PR, r)
                 Dim PR2 As Double = PR * cr2
-                If Math.Abs((PRVAL - p0) / p0) <= 0.001 Then
+                If Math.Abs((PRVAL - p0) / p0) <= EPSILON Then
                     PVAL = ZVal
                     ' RVAL keeps that incident pressure because it is the first key of the impulse
                     ' curves used below.
@@ -1662,8 +1662,8 @@ Public Class frmMain
 
 
                 If SoftwareUnits = Units.Metric Then
-                    Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / 3.28084)  'convert from feet to meters
-                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / 2.20462) 'convert from lbs to kg
+                    Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / METERStoFT)  'convert from feet to meters
+                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
                     Me.txtTheta.Text = r.ToString("N1")
                 ElseIf SoftwareUnits = Units.USCustomary Then
                     Me.txtStandoff.Text = standoff.ToString("N1")
