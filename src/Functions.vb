@@ -37,15 +37,12 @@ Module Functions
     ' 
     Public Sub DisplayToolTip(ByRef sender As Object, ByVal title As String _
                    , ByVal message As String, ByVal icon As Integer)
-        Dim focus_handle As System.IntPtr
         Dim bubbleFlag As Integer = 3
-        Dim iReturn As Integer
 
         ' sender is late-bound and must expose a Handle property.
-        focus_handle = sender.handle
         ' The parent handle comes from the window tree, which may differ from the form that owns
         ' the control.
-        iReturn = XBalloonMsgShow(title, message, sender.Handle.ToInt32, _
+        XBalloonMsgShow(title, message, sender.Handle.ToInt32, _
         GetParent(sender.Handle.ToInt32), 0, bubbleFlag, 0, 0, 0, 0)
     End Sub
 #End Region
@@ -316,7 +313,6 @@ Module Functions
                                          ByVal val As Double, ByVal θ As Double) As Double
 
         Dim point_above As Integer
-        Dim point_below As Integer
 
         Dim interp As Double
         Dim prevInterp As Double

@@ -237,8 +237,8 @@ Public Class frmMain
             '  Parse the line
             values = LineText.Split(","c)
             If iCount = 0 Then
-                BP.XTitle = values(0).ToString
-                BP.YTitle = values(1).ToString
+                BP.XTitle = values(0)
+                BP.YTitle = values(1)
                 '  First line is always the headers
                 iCount += 1
             Else
@@ -1175,14 +1175,14 @@ Public Class frmMain
             'copy CSV data column to clipboard
             Dim ToolStripMenuItem4 As New ToolStripMenuItem
             ToolStripMenuItem4.Name = "copy_CSV_data"
-            ToolStripMenuItem4.Tag = control.Name.ToString
+            ToolStripMenuItem4.Tag = control.Name
             ToolStripMenuItem4.Text = "Copy data"
 
             Dim ToolStripMenuItem7 As ToolStripMenuItem
 
             For i As Integer = 0 To control.GraphPane.CurveList.Count - 1 Step 1
                 ToolStripMenuItem7 = New ToolStripMenuItem
-                ToolStripMenuItem7.Text = control.GraphPane.CurveList(i).Label.Text.ToString
+                ToolStripMenuItem7.Text = control.GraphPane.CurveList(i).Label.Text
                 ToolStripMenuItem7.Tag = i
                 AddHandler ToolStripMenuItem7.Click, AddressOf CopyPlotDataToClipboard
                 ToolStripMenuItem4.DropDownItems.Add(ToolStripMenuItem7)
@@ -1223,9 +1223,9 @@ Public Class frmMain
             Dim i As Integer = 0
 
             'add header information (i.e. name of curve)
-            MyStringBuilder.AppendLine(MyGraph.GraphPane.CurveList.Item(sender.tag).Label.Text.ToString)
+            MyStringBuilder.AppendLine(MyGraph.GraphPane.CurveList.Item(sender.tag).Label.Text)
             'add header information (i.e. X and Y axis title)
-            MyStringBuilder.AppendLine(MyGraph.GraphPane.XAxis.Title.Text.ToString & vbTab & MyGraph.GraphPane.YAxis.Title.Text.ToString)
+            MyStringBuilder.AppendLine(MyGraph.GraphPane.XAxis.Title.Text & vbTab & MyGraph.GraphPane.YAxis.Title.Text)
 
             'add data
             For i = 0 To MyGraph.GraphPane.CurveList.Item(sender.tag).Points.Count - 1 Step 1
@@ -1448,14 +1448,11 @@ Public Class frmMain
             'Compare version numbers
             If LocalVersionValue >= ServerVersionValue Then
                 'Display no updates are available
-                MessageBox.Show("Your version of Blast Pressure Calculator (v" & localVersion.ToString & ") is up to date.", "BPC", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Your version of Blast Pressure Calculator (v" & localVersion & ") is up to date.", "BPC", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 'Display message an update is available
                 MessageBox.Show("A newer version of Blast Pressure Calculator  is available. Please visit http://www.author-site.example/ to download the latest version.", "BPC", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-
-            response.Close()
-            request = Nothing
 
             response.Close()
             request = Nothing
@@ -1620,15 +1617,11 @@ Public Class frmMain
                 ZVal = (RLOW + RHIGH) * 0.5
                 'Compute incident pressure for Z after bi-section iteration
                 CrALPHA = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
-                'compute the Z Problem first for RLOW
-                PR = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, RLOW)
 
                 ' CrALPHA holds the incident pressure at the trial Z here, and cr is the
                 ' coefficient looked up for it.
                 Dim cr As Double = LinearInterpolator2D(PrVsAOI, CrALPHA, r)
                 Dim PRVAL As Double = CrALPHA * cr
-                Dim cr2 As Double = LinearInterpolator2D(PrVsAOI, PR, r)
-                Dim PR2 As Double = PR * cr2
                 If Math.Abs((PRVAL - p0) / p0) <= EPSILON Then
                     PVAL = ZVal
                     ' RVAL keeps that incident pressure because it is the first key of the impulse
