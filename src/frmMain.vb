@@ -340,7 +340,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub cboPreviewData_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboPropertyData.SelectedIndexChanged
+    Private Sub cboPropertyData_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboPropertyData.SelectedIndexChanged
         'display graph data in lstvPreviewData
 
         'create generic objects
@@ -408,7 +408,7 @@ Public Class frmMain
 #Region "BLAST PARAMETER COMPUTATION ROUTINES"
 
     'back calculation of blast parameters by pressure
-    Private Function ValdiateBackCalculationInput() As Boolean
+    Private Function ValidateBackCalculationInput() As Boolean
 
         ' Checks pressure, angle and impulse, collecting every message so all problems show
         ' together in one tooltip on Button2. Returns False if any check fails. Both angle ends
@@ -670,19 +670,19 @@ Public Class frmMain
             Me.BlastParameters.Ir = Ir
 
             'solve for Beta_so
-            Dim fracTempX As Double = 2.5 'default value
-            Dim fracTempY As Integer = 0 'iteration counter
-            Dim fracTempX_old As Double
+            Dim beta As Double = 2.5 'default value
+            Dim iterator As Integer = 0 'iteration counter
+            Dim beta_old As Double
             Do
                 'store old value for comparison later
-                fracTempX_old = fracTempX
+                beta_old = beta
                 'compute new value
-                fracTempX = Me.BlastParameters.Pso * Me.BlastParameters.t_o * Math.Exp(-fracTempX_old) * (fracTempX_old * Math.Exp(fracTempX_old) - Math.Exp(fracTempX_old) + 1) / Me.BlastParameters.Iso / fracTempX_old
-                fracTempY += 1
-            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < EPSILON Or fracTempY > 50
+                beta = Me.BlastParameters.Pso * Me.BlastParameters.t_o * Math.Exp(-beta_old) * (beta_old * Math.Exp(beta_old) - Math.Exp(beta_old) + 1) / Me.BlastParameters.Iso / beta_old
+                iterator += 1
+            Loop Until (Math.Abs((beta - beta_old) / (beta_old))) < EPSILON Or iterator > 50
 
             'store Beta_so as global variable
-            Me.BlastParameters.beta_so = fracTempX
+            Me.BlastParameters.beta_so = beta
 
             'generate plotting points for incident pressure
             Dim Psot As List(Of Double())
@@ -705,18 +705,18 @@ Public Class frmMain
             Me.BlastParameters.PsoT = Psot
 
             'solve for Beta_r
-            fracTempX = 2.5 'default value
-            fracTempY = 0 'iteration counter
+            beta = 2.5 'default value
+            iterator = 0 'iteration counter
             Do
                 'store old value for comparison later
-                fracTempX_old = fracTempX
+                beta_old = beta
                 'compute new value
-                fracTempX = Me.BlastParameters.Pr * Me.BlastParameters.t_o * Math.Exp(-fracTempX_old) * (fracTempX_old * Math.Exp(fracTempX_old) - Math.Exp(fracTempX_old) + 1) / Me.BlastParameters.Ir / fracTempX_old
-                fracTempY += 1
-            Loop Until (Math.Abs((fracTempX - fracTempX_old) / (fracTempX_old))) < EPSILON Or fracTempY > 50
+                beta = Me.BlastParameters.Pr * Me.BlastParameters.t_o * Math.Exp(-beta_old) * (beta_old * Math.Exp(beta_old) - Math.Exp(beta_old) + 1) / Me.BlastParameters.Ir / beta_old
+                iterator += 1
+            Loop Until (Math.Abs((beta - beta_old) / (beta_old))) < EPSILON Or iterator > 50
 
             'store Beta_r as global variable
-            Me.BlastParameters.beta_r = fracTempX
+            Me.BlastParameters.beta_r = beta
 
             'generate plotting points for reflected pressure
             Dim PrT As List(Of Double())
@@ -788,7 +788,7 @@ Public Class frmMain
                 emsg = emsg & "Scaled distance Z out of bounds for negative reflected pressure calculation." & vbNewLine
             End If
 
-            Dim tmp As Double
+            Dim y_new As Double
 
             '################
             'NEGATIVE INCIDENT
@@ -818,21 +818,21 @@ Public Class frmMain
                 Do
                     ' With a linear residual, the first secant step lands on the root up to
                     ' rounding, so the loop normally ends after one pass. The 50-pass cap only
-                    ' matters if rounding keeps |tmp| at or above 0.001.
+                    ' matters if rounding keeps |y_new| at or above 0.001.
                     With Me.BlastParameters
                         'compute new value
                         frac_new = frac_new2 - y_new2 * (frac_new2 - frac_old) / (y_new2 - y_old)
-                        tmp = .PsNeg * 9 * (.toNeg * frac_new) ^ 2 * (3 * (.toNeg * frac_new) ^ 2 - 8 * (.toNeg * frac_new) ^ 2 + 6 * (.toNeg * frac_new) ^ 2) / (16 * (.toNeg * frac_new) ^ 3) - .IsNeg
+                        y_new = .PsNeg * 9 * (.toNeg * frac_new) ^ 2 * (3 * (.toNeg * frac_new) ^ 2 - 8 * (.toNeg * frac_new) ^ 2 + 6 * (.toNeg * frac_new) ^ 2) / (16 * (.toNeg * frac_new) ^ 3) - .IsNeg
                     End With
 
                     'replace old values with newly computed values
                     frac_old = frac_new2
                     y_old = y_new2
                     frac_new2 = frac_new
-                    y_new2 = tmp
+                    y_new2 = y_new
                     counter = counter + 1
 
-                Loop Until Math.Abs(tmp) < EPSILON Or counter > 50
+                Loop Until Math.Abs(y_new) < EPSILON Or counter > 50
 
                 'generate points for negative incident pressure plot
 
@@ -880,16 +880,16 @@ Public Class frmMain
                     With Me.BlastParameters
                         'compute new value
                         frac_new = frac_new2 - y_new2 * (frac_new2 - frac_old) / (y_new2 - y_old)
-                        tmp = .PrNeg * 9 * (.toNeg * frac_new) ^ 2 * (3 * (.toNeg * frac_new) ^ 2 - 8 * (.toNeg * frac_new) ^ 2 + 6 * (.toNeg * frac_new) ^ 2) / (16 * (.toNeg * frac_new) ^ 3) - .IrNeg
+                        y_new = .PrNeg * 9 * (.toNeg * frac_new) ^ 2 * (3 * (.toNeg * frac_new) ^ 2 - 8 * (.toNeg * frac_new) ^ 2 + 6 * (.toNeg * frac_new) ^ 2) / (16 * (.toNeg * frac_new) ^ 3) - .IrNeg
                     End With
                     'replace old values with newly computed values
                     frac_old = frac_new2
                     y_old = y_new2
                     frac_new2 = frac_new
-                    y_new2 = tmp
+                    y_new2 = y_new
                     counter = counter + 1
 
-                Loop Until Math.Abs(tmp) < EPSILON Or counter > 50
+                Loop Until Math.Abs(y_new) < EPSILON Or counter > 50
 
                 'generate points for negative reflected pressure plot
                 With Me.BlastParameters
@@ -1160,35 +1160,35 @@ Public Class frmMain
         space.Tag = "Line1"
         space.Text = "Line1"
 
-        Dim ToolStripMenuItem6 As New ToolStripMenuItem
+        Dim clearResultsItem As New ToolStripMenuItem
         ' ClearResults takes no parameters; relaxed delegate conversion lets it serve as the Click
         ' handler.
-        AddHandler ToolStripMenuItem6.Click, AddressOf ClearResults
-        ToolStripMenuItem6.Text = "Clear Results"
+        AddHandler clearResultsItem.Click, AddressOf ClearResults
+        clearResultsItem.Text = "Clear Results"
 
         'add these to primary context menu collection
-        menuStrip.Items.Insert(0, ToolStripMenuItem6)
+        menuStrip.Items.Insert(0, clearResultsItem)
 
         ' The copy submenu only appears when the graph has curves. Each entry's Tag holds the
         ' curve index that CopyPlotDataToClipboard reads back.
         If control.GraphPane.CurveList.Count > 0 Then
             'copy CSV data column to clipboard
-            Dim ToolStripMenuItem4 As New ToolStripMenuItem
-            ToolStripMenuItem4.Name = "copy_CSV_data"
-            ToolStripMenuItem4.Tag = control.Name
-            ToolStripMenuItem4.Text = "Copy data"
+            Dim copyDataItem As New ToolStripMenuItem
+            copyDataItem.Name = "copy_CSV_data"
+            copyDataItem.Tag = control.Name
+            copyDataItem.Text = "Copy data"
 
-            Dim ToolStripMenuItem7 As ToolStripMenuItem
+            Dim curveItem As ToolStripMenuItem
 
             For i As Integer = 0 To control.GraphPane.CurveList.Count - 1 Step 1
-                ToolStripMenuItem7 = New ToolStripMenuItem
-                ToolStripMenuItem7.Text = control.GraphPane.CurveList(i).Label.Text
-                ToolStripMenuItem7.Tag = i
-                AddHandler ToolStripMenuItem7.Click, AddressOf CopyPlotDataToClipboard
-                ToolStripMenuItem4.DropDownItems.Add(ToolStripMenuItem7)
+                curveItem = New ToolStripMenuItem
+                curveItem.Text = control.GraphPane.CurveList(i).Label.Text
+                curveItem.Tag = i
+                AddHandler curveItem.Click, AddressOf CopyPlotDataToClipboard
+                copyDataItem.DropDownItems.Add(curveItem)
             Next
 
-            menuStrip.Items.Insert(0, ToolStripMenuItem4)
+            menuStrip.Items.Insert(0, copyDataItem)
             ' In both branches the separator lands after the custom items and the first built-in
             ' ZedGraph item.
             menuStrip.Items.Insert(3, space)
@@ -1492,16 +1492,16 @@ Public Class frmMain
         'vector is formed, it is interated again to determine the
         'solution pair of scaled distance Z and reflection coefficient.
 
-        Dim r, p0, i0, PG, PR, standoff As Double
-        Dim ZLow, ZHigh, ZVal, CrALPHA, IR, RLOW, RHIGH As Double
-        Dim PVAL, RVAL As Double 'solution scaled distance and matching incident pressure
+        Dim theta, p0, i0, PsoTrial, W, standoff As Double
+        Dim ZLow, ZHigh, ZVal, ScaledImpulse As Double
+        Dim ZSolution, PsoSolution As Double 'solution scaled distance and matching incident pressure
         Dim iterator As Integer 'iteration counter
 
 
 
 
         'calculates blast parameters
-        If Not ValdiateBackCalculationInput() Then
+        If Not ValidateBackCalculationInput() Then
             Me.tssStatus.Text = "Errors detected in input."
             Me.tssStatus.Image = Me.imgMain.Images(1)
             Exit Sub
@@ -1512,12 +1512,12 @@ Public Class frmMain
         If SoftwareUnits = Units.Metric Then
             p0 = Double.Parse(Me.txtPressure.Text) * KPAtoPSI  'convert from kPa to psi
             i0 = Double.Parse(Me.txtImpulse.Text) * KPAtoPSI 'convert kPa-ms to psi-ms
-            r = Double.Parse(Me.txtAOI2.Text)
+            theta = Double.Parse(Me.txtAOI2.Text)
 
         Else
             p0 = Double.Parse(Me.txtPressure.Text)
             i0 = Double.Parse(Me.txtImpulse.Text)
-            r = Double.Parse(Me.txtAOI2.Text)
+            theta = Double.Parse(Me.txtAOI2.Text)
         End If
 
         'Top part of the function, looking to match pressures
@@ -1525,7 +1525,7 @@ Public Class frmMain
         'Part 1 of pressure back calculation
         'PROCEDURE = First find Z that match the Pso value
 
-        If r = 90 Then
+        If theta = 90 Then
 
             ' At 90 degrees the target is the incident pressure itself. Pressure falls as Z grows,
             ' so a computed value below the target moves the upper bound down. The search covers
@@ -1544,11 +1544,11 @@ Public Class frmMain
 
 
                 'compute the test Pso value for given Z
-                PG = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
+                PsoTrial = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
 
                 ' p0 is above zero after validation, so the relative error is defined.
-                If Math.Abs((PG - p0) / p0) <= EPSILON Then
-                    PVAL = ZVal
+                If Math.Abs((PsoTrial - p0) / p0) <= EPSILON Then
+                    ZSolution = ZVal
                     Exit Do
                 End If
 
@@ -1556,7 +1556,7 @@ Public Class frmMain
                 iterator += 1
 
                 'begin bisection search
-                If PG < p0 Then ZHigh = ZVal Else ZLow = ZVal
+                If PsoTrial < p0 Then ZHigh = ZVal Else ZLow = ZVal
 
             Loop
 
@@ -1575,22 +1575,22 @@ Public Class frmMain
                 'use the scaled impulse to find W, then R
 
                 'Set up initial conditions
-                IR = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Scaled Incident Impulse").Points, PVAL)
-                PR = (i0 / IR) ^ 3
+                ScaledImpulse = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Scaled Incident Impulse").Points, ZSolution)
+                W = (i0 / ScaledImpulse) ^ 3
                 'Compute the distance from the Incident Case
-                standoff = PVAL * PR ^ (1 / 3)
+                standoff = ZSolution * W ^ (1 / 3)
 
                 If SoftwareUnits = Units.Metric Then
                     ' The US result is rounded to one decimal before conversion to metric. The
                     ' forward run below uses these rounded inputs, so its pressure can differ
                     ' slightly from the target.
                     Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / METERStoFT) 'convert from feet to meters
-                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
-                    Me.txtTheta.Text = r.ToString("N1")
+                    Me.txtTNTMass.Text = CStr(CDbl(W.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
+                    Me.txtTheta.Text = theta.ToString("N1")
                 ElseIf SoftwareUnits = Units.USCustomary Then
                     Me.txtStandoff.Text = standoff.ToString("N1")
-                    Me.txtTNTMass.Text = PR.ToString("N1")
-                    Me.txtTheta.Text = r.ToString("N1")
+                    Me.txtTNTMass.Text = W.ToString("N1")
+                    Me.txtTheta.Text = theta.ToString("N1")
                 End If
 
                 ' CalculateBlastParameters clears the analysis and validates again, working from
@@ -1599,39 +1599,38 @@ Public Class frmMain
             End If
 
 
-        ElseIf r < 90 Then
+        ElseIf theta < 90 Then
 
             'AOI is between 0 and 90 degrees
 
             'Set the initial conditions
-            RLOW = 0.45
-            ' Below 90 degrees the match is on the reflected pressure Pso·Cr(Pso, r), with Pso
+            ZLow = 0.45
+            ' Below 90 degrees the match is on the reflected pressure Pso·Cr(Pso, theta), with Pso
             ' read at the trial Z. Bounds and tolerance are as in the side-on case.
-            RHIGH = 100
+            ZHigh = 100
             ZVal = 0
             iterator = 0
 
             ' At most 51 passes here; the check below treats 51 as no match.
             Do While iterator <= 50
                 'Compute Z
-                ZVal = (RLOW + RHIGH) * 0.5
+                ZVal = (ZLow + ZHigh) * 0.5
                 'Compute incident pressure for Z after bi-section iteration
-                CrALPHA = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
+                PsoTrial = Linterp_Standard_Binary_Search(Me.BlastProperties.Find(Function(x) x.Name = "Incident Pressure").Points, ZVal)
 
-                ' CrALPHA holds the incident pressure at the trial Z here, and cr is the
-                ' coefficient looked up for it.
-                Dim cr As Double = LinearInterpolator2D(PrVsAOI, CrALPHA, r)
-                Dim PRVAL As Double = CrALPHA * cr
+                ' cr is the reflection coefficient for the incident pressure at the trial Z.
+                Dim cr As Double = LinearInterpolator2D(PrVsAOI, PsoTrial, theta)
+                Dim PRVAL As Double = PsoTrial * cr
                 If Math.Abs((PRVAL - p0) / p0) <= EPSILON Then
-                    PVAL = ZVal
-                    ' RVAL keeps that incident pressure because it is the first key of the impulse
-                    ' curves used below.
-                    RVAL = CrALPHA
+                    ZSolution = ZVal
+                    ' PsoSolution keeps that incident pressure because it is the first key of the
+                    ' impulse curves used below.
+                    PsoSolution = PsoTrial
                     Exit Do
                 End If
 
                 iterator += 1
-                If PRVAL < p0 Then RHIGH = ZVal Else RLOW = ZVal
+                If PRVAL < p0 Then ZHigh = ZVal Else ZLow = ZVal
             Loop
 
             ' Hack to test if solution pair of Zsolution and CrAlpha
@@ -1648,20 +1647,20 @@ Public Class frmMain
                 'PROCEDURE = find Ir then determine W and R
 
                 'Set up initial conditions
-                IR = LinearInterpolator2D(IrVsAOI, RVAL, r)
-                PR = (i0 / IR) ^ 3
+                ScaledImpulse = LinearInterpolator2D(IrVsAOI, PsoSolution, theta)
+                W = (i0 / ScaledImpulse) ^ 3
                 'Compute the Actual distance
-                standoff = PVAL * PR ^ (1 / 3)
+                standoff = ZSolution * W ^ (1 / 3)
 
 
                 If SoftwareUnits = Units.Metric Then
                     Me.txtStandoff.Text = CStr(CDbl(standoff.ToString("N1")) / METERStoFT)  'convert from feet to meters
-                    Me.txtTNTMass.Text = CStr(CDbl(PR.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
-                    Me.txtTheta.Text = r.ToString("N1")
+                    Me.txtTNTMass.Text = CStr(CDbl(W.ToString("N1")) / KGtoLBS) 'convert from lbs to kg
+                    Me.txtTheta.Text = theta.ToString("N1")
                 ElseIf SoftwareUnits = Units.USCustomary Then
                     Me.txtStandoff.Text = standoff.ToString("N1")
-                    Me.txtTNTMass.Text = PR.ToString("N1")
-                    Me.txtTheta.Text = r.ToString("N1")
+                    Me.txtTNTMass.Text = W.ToString("N1")
+                    Me.txtTheta.Text = theta.ToString("N1")
                 End If
 
                 Call CalculateBlastParameters()
